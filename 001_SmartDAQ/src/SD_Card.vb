@@ -1,0 +1,4 @@
+Public Class SD_Card
+    Inherits System.Windows.Forms.Form
+
+End Class
