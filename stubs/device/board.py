@@ -65,7 +65,7 @@ class Board:
         self.replies = 0
         self.answered = 0
         self.silent = 0                                     # commands still to leave unanswered
-        self.out = bytearray()
+        self.out = []                                       # replies waiting for the line
         for item in opts.input or []:
             self.console(item)
 
@@ -189,7 +189,7 @@ class Board:
                 sums = "%04d" % ((int(sums) + 1) % 10000)
                 log("spoiled", text)
             text = "<%s+%s>" % (payload, sums)
-        self.out += text.encode("ascii")
+        self.out.append(bytearray(text.encode("ascii")))
 
     def handle(self, frame):
         """One "(...)" frame from the program."""
@@ -244,7 +244,7 @@ def main():
 
     received = ""
     next_frame = time.monotonic()
-    credit, last = 0.0, time.monotonic()
+    credit, last, idle_until = 0.0, time.monotonic(), 0.0
     try:
         while True:
             r, _, _ = select.select([master], [], [], 0.001)
@@ -263,15 +263,20 @@ def main():
                 with board.lock:
                     board.send(board.stream_frame())
                 next_frame = max(next_frame + board.period, now - board.period)
-            # bytes go out as fast as the line's baud rate lets them
+            # bytes go out as fast as the line's baud rate lets them, and the board takes five
+            # characters' time to turn from one reply to the next
             baud = SPEEDS.get(termios.tcgetattr(slave)[5], 9600)
             credit = min(credit + (now - last) * baud / 10.0, max(1.0, baud / 10.0 * 0.002))
             last = now
-            if board.out and credit >= 1:
-                n = min(int(credit), len(board.out))
-                os.write(master, bytes(board.out[:n]))
-                del board.out[:n]
+            if board.out and credit >= 1 and now >= idle_until:
+                reply = board.out[0]
+                n = min(int(credit), len(reply))
+                os.write(master, bytes(reply[:n]))
+                del reply[:n]
                 credit -= n
+                if not reply:
+                    board.out.pop(0)
+                    idle_until = now + 50.0 / baud
     except KeyboardInterrupt:
         pass
     finally:
