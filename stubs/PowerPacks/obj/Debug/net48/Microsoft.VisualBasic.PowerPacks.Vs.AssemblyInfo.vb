@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("Microsoft.VisualBasic.PowerPacks.Vs"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+1d9b5506643a5b56cf668e8214a1aa9380b360d4"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+10101f413d14017c2b273c3fa913fc0096f96403"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Microsoft.VisualBasic.PowerPacks.Vs"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Microsoft.VisualBasic.PowerPacks.Vs"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
