@@ -89,10 +89,10 @@ Module Module_Scale
         End If
     End Sub
 
-    ' AUTO fits the axis to the voltages recorded for the shown channels; unchecked it returns
-    ' to 0..5 V. With no data the scale stays.
+    ' AUTO (AutoCheck off) is ticked here when it fits the axis to the voltages recorded for the
+    ' shown channels; with no data it stays unticked. Unticking returns the axis to 0..5 V.
     Public Sub AutoScale_Process()
-        If Form1.cbAutoScale.Checked Then
+        If Not Form1.cbAutoScale.Checked Then
             Dim hi As Double = Double.MinValue
             Dim lo As Double = Double.MaxValue
             For k As Integer = 0 To 5
@@ -114,9 +114,11 @@ Module Module_Scale
             End If
             Form1.txtMaxVoltage.Text = hi.ToString("0.00")
             Form1.txtMinVoltage.Text = lo.ToString("0.00")
+            Form1.cbAutoScale.Checked = True
         Else
             Form1.txtMaxVoltage.Text = "5.00"
             Form1.txtMinVoltage.Text = "0.00"
+            Form1.cbAutoScale.Checked = False
         End If
         ProcessYAxisScale()
     End Sub

@@ -22,7 +22,7 @@ Public Class check_update
             Using response As Net.WebResponse = request.GetResponse(),
                   reader As New IO.StreamReader(response.GetResponseStream())
                 Dim latest As New Version(reader.ReadToEnd().Trim())
-                If latest > My.Application.Info.Version Then Return latest
+                If latest > GetType(check_update).Assembly.GetName().Version Then Return latest
             End Using
         Catch ex As Exception
         End Try

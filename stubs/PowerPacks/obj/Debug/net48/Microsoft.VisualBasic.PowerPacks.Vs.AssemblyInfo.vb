@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("Microsoft.VisualBasic.PowerPacks.Vs"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+2ac9cb2d025841708df11dd5c132eccf0b4d8fdc"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+5375d088650e5393daa919b923affdd73330cd32"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("Microsoft.VisualBasic.PowerPacks.Vs"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("Microsoft.VisualBasic.PowerPacks.Vs"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
