@@ -374,6 +374,11 @@ Partial Public Class Form1
                 'Read FW-Version
                 cmd_str = "(ZFWr)"
                 SerialComm(cmd_str)
+                ' ProcessCommand has warned of a firmware older than 1.3: the connection ends here.
+                If sw_version <> "" AndAlso sw_version < 1.3 Then
+                    SerialPort1.Close()
+                    GoTo CompleteConnect
+                End If
 
                 Threading.Thread.Sleep(10)
 
