@@ -47,6 +47,7 @@ Public Class SerialPatches
         harmony.Patch(port.GetProperty("ReceivedBytesThreshold").GetGetMethod(), prefix("GetThreshold"))
         harmony.Patch(port.GetMethod("ReadExisting"), prefix("ReadExisting"))
         harmony.Patch(GetType(Process).GetMethod("Start", {GetType(String)}), prefix("StartAddress"))
+        harmony.Patch(GetType(Drawing.Image).GetMethod("Save", {GetType(String), GetType(Drawing.Imaging.ImageFormat)}), prefix("SaveImage"))
     End Sub
 
     Private Shared Function SetParityReplace(ByVal __instance As SerialPort, ByVal value As Byte) As Boolean
@@ -89,6 +90,11 @@ Public Class SerialPatches
         End If
         Return True
     End Function
+
+    ' MONO_IOMAP maps the programs' "folder\name" paths for streams but not for Image.Save.
+    Private Shared Sub SaveImage(ByRef __0 As String)
+        __0 = __0.Replace("\"c, "/"c)
+    End Sub
 
     ' Mono never raises DataReceived: raise it for each open SerialPort field of each open form
     ' when new bytes have come and BytesToRead has reached the port's threshold.
