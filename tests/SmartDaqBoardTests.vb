@@ -1,89 +1,8 @@
 Imports SmartDAQ
 
-' SmartDAQ with a board: connect, pins, the stream and its graph, trigger, wireless. The test plays
-' the board on its own pty, answering as the program's code reads the board.
+' SmartDAQ with a board: connect, pins, the stream and its graph, trigger, wireless.
 Public Class SmartDaqBoardTests
-    Implements IDisposable
-
-    Private ReadOnly form As Global.SmartDAQ.Form1 = SmartDaqForm.Shown()
-    Private ReadOnly board As New BoardPty()
-    Private firmware As String = "0130"
-    Private wireless As Boolean
-    Private silent As Boolean
-
-    Public Sub New()
-        board.Answer = AddressOf Answer
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If form.cmdRun.Text = "Stop" Then form.cmdRun.PerformClick()
-        For Each box As CheckBox In {form.cbaB2, form.cbaA5, form.cbaA3, form.cbaA2, form.cbaA1, form.cbaA0}
-            box.Checked = False
-        Next
-        form.cbOnTrigger.Checked = False
-        If form.cmdConnect.Text = "Disconnect" Then Disconnect()
-        board.Dispose()
-    End Sub
-
-    Private Function Answer(ByVal command As String) As String
-        Dim body As String = command.Trim("("c, ")"c)
-        If silent Then Return Nothing
-        If wireless Then
-            If body = "0000" Then Return Nothing
-            body = body.Substring(0, body.LastIndexOf("+"c))
-        End If
-        Dim frame As String
-        Select Case body
-            Case "ZMDr" : frame = "<ZMDr:iCP12v0>"
-            Case "ZIDr" : frame = "<ZIDr:0000124>"
-            Case "ZFWr" : frame = "<ZFWr:0100" & firmware & ">"
-            Case "PCMr" : frame = "<PCMr:A0001|B0002|C0080>"
-            Case "ACMr" : frame = "<ACMr:a0200>"
-            Case "ZDMw:1" : Return Nothing
-            Case Else : Return "#"
-        End Select
-        Return If(wireless, Signed(frame), frame)
-    End Function
-
-    ' A frame with the "+XXSS" suffix of the wireless link: XOR, then sum, last two digits.
-    Private Shared Function Signed(ByVal frame As String) As String
-        Dim x, s As Integer
-        For Each ch As Char In frame.Substring(1, frame.Length - 2)
-            x = x Xor AscW(ch)
-            s += AscW(ch)
-        Next
-        Return frame.Substring(0, frame.Length - 1) & "+" & (x Mod 100).ToString("00") & (s Mod 100).ToString("00") & ">"
-    End Function
-
-    ' Connects, and waits until the command queued at the end of connecting (PCMe) has gone out.
-    Private Function Connect() As List(Of String)
-        form.cboPort.Text = board.SlaveName
-        Dim messages As List(Of String) = Answering(Sub() form.cmdConnect.PerformClick())
-        BoardPty.Pump(Function() String.IsNullOrEmpty(Module_Functions.txBufStr), 2000)
-        connecting = board.Received(300)
-        Return messages
-    End Function
-    Private connecting As String
-
-    Private Sub Disconnect()
-        form.cmdConnect.PerformClick()
-        Assert.True(BoardPty.Pump(Function() Not form.SerialPort1.IsOpen, 3000))
-    End Sub
-
-    Private Function Sent(ByVal ms As Integer) As String
-        Return Text.RegularExpressions.Regex.Replace(board.Received(ms), "\((PCMr|ACMr)[^)]*\)", "")
-    End Function
-
-    ' Runs at 50 mSec (the port reads once 4800 / 50 = 96 bytes wait), until the first plot after Run
-    ' has cleared the buffers.
-    Private Sub RunAt50mSec()
-        form.cboPeriod.SelectedItem = "50"
-        form.cmdRun.PerformClick()
-        For i As Integer = 1 To 4
-            board.Reply("<TT0r:A0000|B0000|C0000|a0000|b0000>")
-        Next
-        Assert.True(BoardPty.Pump(Function() Not Module_Graph.Run_Start, 3000))
-    End Sub
+    Inherits SmartDaqBoard
 
     <Fact>
     Public Sub UsbConnectShowsTheModelAndDisconnectTellsTheBoard()
@@ -199,5 +118,67 @@ Public Class SmartDaqBoardTests
         silent = False
         form.DataUpdate("<ACMr:a0200+0000>")
         Assert.StartsWith("Err count:1", form.TextBox3.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SignalAndPortSettingsSendTheirCommands()
+        Connect()
+        form.cbVref.Checked = True
+        form.cmdRedLED.PerformClick()
+        form.cmdRedLED.PerformClick()
+        form.cmdGrnLED.PerformClick()
+        form.cmdPullUp.PerformClick()
+        form.cmdPullUp.PerformClick()
+        form.cbVref.Checked = False
+        Assert.Equal("(AVPe)(RB51)(RB50)(RB41)(PUBe)(PUBw:11111111)(PUBd)(AVPd)", Sent(1000))
+        form.cbVref.Checked = True
+        Assert.Equal(4.096, Module_Graph.ActualVdd)
+        form.cbVref.Checked = False
+        form.cmdGrnLED.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SampleRateAndUnitSetTheTimeAxis()
+        Connect()
+        form.cboSeconds.SelectedItem = "Sec"
+        form.cboPeriod.SelectedItem = "2"
+        Assert.Equal("Time [Min]", form.lblTime.Text)
+        Assert.Equal("1.67", form.lblSec1.Text)
+        Assert.Equal("16.7", form.lblSec10.Text)
+        form.cboSeconds.SelectedItem = "mSec"
+        form.cboPeriod.SelectedItem = "100"
+        Assert.Equal("Time [Sec]", form.lblTime.Text)
+        Assert.Equal("50", form.lblSec10.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DisplayModesZoomPauseAndASingleSweep()
+        Connect()
+        form.cbaA0.Checked = True
+        form.cboPeriod.SelectedItem = "50"
+        Dim modes As New List(Of String)
+        For i As Integer = 1 To 3
+            form.cmdGraphMode.PerformClick()
+            modes.Add(form.cmdGraphMode.Text)
+        Next
+        Assert.Equal({"<<<<<", ">>->>", ">------"}, modes)
+        form.btZoomInc.PerformClick()
+        form.btZoomInc.PerformClick()
+        form.btZoomInc.PerformClick()
+        Assert.Equal("10", form.txtWidthScale.Text)
+        Assert.False(form.btZoomInc.Enabled)
+        Assert.Equal("0.25", form.lblSec1.Text)
+        form.cmdSamplingMode.PerformClick()
+        Assert.Equal("Single", form.cmdSamplingMode.Text)
+        RunAt50mSec()
+        For t As Integer = 1 To 60                                       ' a sweep is 500 / 10 points
+            board.Reply("<TT0r:A0000|B0000|C0000|a0200>")
+        Next
+        Assert.True(BoardPty.Pump(Function() form.cmdPause.Text = "Resume", 3000))
+        form.cmdPause.PerformClick()
+        Assert.Equal("Pause", form.cmdPause.Text)
+        form.cmdSamplingMode.PerformClick()
+        form.cmdReset.PerformClick()
+        Assert.Equal("1", form.txtWidthScale.Text)
     End Sub
 End Class

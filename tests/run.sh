@@ -15,9 +15,12 @@ if [ -z "$DISPLAY" ]; then
   sleep 1
 fi
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-console=$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
 out=$root/tests/bin/Debug/net48
+# the runner runs from the tests' folder, which is then the programs' folder for their files
+cp "$packages"/xunit.runner.console/2.9.3/tools/net472/* "$out/"
+console=$out/xunit.console.exe
 status=0
+cd "$out"
 MONO_IOMAP=all LD_PRELOAD=$native/libptyserial.so LD_LIBRARY_PATH=$native \
   mono "$root/stubs/Launcher/bin/Debug/net48/Launcher.exe" "$console" "$out/Tests.dll" \
   -noappdomain -parallel none -xml "$out/results.xml" "$@" || status=$?
