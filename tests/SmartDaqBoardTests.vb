@@ -181,4 +181,15 @@ Public Class SmartDaqBoardTests
         form.cmdReset.PerformClick()
         Assert.Equal("1", form.txtWidthScale.Text)
     End Sub
+
+    <Fact>
+    Public Sub ATwelveBitBoardIsReadOnA4095Scale()
+        form.DataUpdate("<ZIDr:00002A4>")
+        Assert.Equal(12, Module_Scale.adc_resolution)
+        form.DataUpdate("<ACMr:a0800|b0FFF>")
+        Assert.Equal(2.501, Module_Functions.sgLatestADC(0), 3)
+        Assert.Equal(5.0, Module_Functions.sgLatestADC(1), 3)
+        form.DataUpdate("<ZIDr:0000124>")
+        Assert.Equal(10, Module_Scale.adc_resolution)
+    End Sub
 End Class
