@@ -13,8 +13,7 @@ case $name in
   *) echo "usage: $0 SmartDAQ|ioControl|pwmGenerator [board options]" >&2; exit 2 ;;
 esac
 native=$root/stubs/native
-[ -f "$native/libptyserial.so" ] || gcc -shared -fPIC -O2 -o "$native/libptyserial.so" "$native/ptyserial.c" -ldl
-[ -f "$native/libkernel32.so" ] || gcc -shared -fPIC -O2 -o "$native/libkernel32.so" "$native/kernel32.c"
+"$native/build.sh"
 exe=$root/$dir/src/bin/Debug/net48/$name.exe
 launcher=$root/stubs/Launcher/bin/Debug/net48/Launcher.exe
 [ -f "$exe" ] && [ -f "$launcher" ] || dotnet build "$root/Programs.sln" >/dev/null

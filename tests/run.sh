@@ -6,8 +6,7 @@ root=$(cd "$(dirname "$0")/.." && pwd)
 cd "$root"
 dotnet build Programs.sln -nologo -v q
 native=$root/stubs/native
-gcc -shared -fPIC -O2 -o "$native/libptyserial.so" "$native/ptyserial.c" -ldl
-gcc -shared -fPIC -O2 -o "$native/libkernel32.so" "$native/kernel32.c"
+"$native/build.sh"
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:98
   Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 & xvfb=$!
