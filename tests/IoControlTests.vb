@@ -82,6 +82,16 @@ Public Class IoControlTests
     End Sub
 
     <Fact>
+    Public Sub AllOutputAfterAllAnalogEndsWithEveryPinAnOutput()
+        form.cmdAll_Analog.PerformClick()
+        board.Received()
+        form.cmdAll_Output.PerformClick()
+        Dim sent As String = Text.RegularExpressions.Regex.Replace(board.Received(), "\((PP[ABC]r|A[AB]\dr)\)", "")
+        Assert.Equal("(RA0i)(RA1i)(RA2i)(RA3i)(RA5i)(RB2i)(PPAw:ooooxoxx)(PPBw:oooxxxxx)(PPCw:oooxxxoo)", sent)
+        Assert.Equal("Output", form.cmdTypeB2.Text)
+    End Sub
+
+    <Fact>
     Public Sub PullUpEnablesAndWritesPortB()
         board.Received()
         form.cmdPullUp.PerformClick()

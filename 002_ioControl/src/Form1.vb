@@ -844,6 +844,17 @@ Public Class Form1
         Dim sb As String = CType(sender, System.Windows.Forms.Button).Name
         ' Only set for Low and High, and only read in that branch.
         Dim pinColor As Color
+        If sb = cmdAll_Input.Name Or sb = cmdAll_Output.Name Then
+            ' Each box that was checked fires its CheckedChanged handler here. That handler sends
+            ' its own input command, flips neighboring boxes' Enabled, and sets the type text to
+            ' "Input". The port writes below come after it, so the pins end as the buttons say.
+            cbaA0.Checked = False
+            cbaA1.Checked = False
+            cbaA2.Checked = False
+            cbaA3.Checked = False
+            cbaA5.Checked = False
+            cbaB2.Checked = False
+        End If
         If sb = cmdAll_Input.Name Then
             ' Each mask has one character per bit, 0 to 7. "x" marks a bit the form does not
             ' offer, matching the indices read in dataUpdate.
@@ -892,16 +903,6 @@ Public Class Form1
             cmdTypeA5.Enabled = True
             cmdTypeB2.Enabled = True
 
-            ' Each box that was checked fires its CheckedChanged handler here. That handler sends
-            ' its own input command, flips neighboring boxes' Enabled, and sets the type text to
-            ' "Input".
-            cbaA0.Checked = False
-            cbaA1.Checked = False
-            cbaA2.Checked = False
-            cbaA3.Checked = False
-            cbaA5.Checked = False
-            cbaB2.Checked = False
-
             ' This puts the chain back to its starting state, with only A0 enabled, undoing the
             ' enables the handlers just toggled.
             cbaA1.Enabled = False
@@ -910,8 +911,8 @@ Public Class Form1
             cbaA5.Enabled = False
             cbaB2.Enabled = False
 
-            ' These must come after the unchecks above, or the handlers would overwrite the type
-            ' text with "Input".
+            ' These must come after the unchecks at the top, or the handlers would overwrite the
+            ' type text with "Input".
             cmdTypeA0.Text = Value
             cmdStatusA0.Enabled = an
             cmdTypeA1.Text = Value
