@@ -62,6 +62,20 @@ Public Class PwmGeneratorTests
     End Sub
 
     <Fact>
+    Public Sub ReconnectSendsWhatTheWindowShows()
+        ScrollTo(form.HScrollBar_Freq, 49)
+        ScrollTo(form.HScrollBar_PWM1, 513)
+        ScrollTo(form.HScrollBar_PWM2, 512)
+        form.cmdPWM2_On.PerformClick()
+        form.cmdConnect.PerformClick()
+        board.Received()
+        form.cmdConnect.PerformClick()
+        Assert.Equal("(ZMDr)(PM1f:049k)(PM1d)(PM2e)(PM1r:0513)(PM2r:0512)", board.Received())
+        Assert.Equal("49", form.txtPWM_Frequency.Text)
+        Assert.Equal("On", form.cmdPWM2_On.Text)
+    End Sub
+
+    <Fact>
     Public Sub CommandLinesGoOutAsTyped()
         board.Received()
         form.txtLine1.Text = "(RB41)"

@@ -45,13 +45,13 @@ Public Class Form1
 
             'Send
             SerialPort1.Write("(ZMDr)")
-            ' These match the form's starting state: 10k frequency, both outputs "Off", and both
-            ' duty sliders at 0.
-            SerialPort1.Write("(PM1f:010k)")
-            SerialPort1.Write("(PM1d)")
-            SerialPort1.Write("(PM2d)")
-            SerialPort1.Write("(PM1r:0000)")
-            SerialPort1.Write("(PM2r:0000)")
+            ' These send what the window shows: at the first Connect the form's starting state, 10k
+            ' frequency, both outputs "Off", and both duty sliders at 0.
+            SerialPort1.Write("(PM1f:" & Format(HScrollBar_Freq.Value, "000") & "k)")
+            SerialPort1.Write(If(cmdPWM1_On.Text = "On", "(PM1e)", "(PM1d)"))
+            SerialPort1.Write(If(cmdPWM2_On.Text = "On", "(PM2e)", "(PM2d)"))
+            SerialPort1.Write("(PM1r:" & Format(HScrollBar_PWM1.Value, "0000") & ")")
+            SerialPort1.Write("(PM2r:" & Format(HScrollBar_PWM2.Value, "0000") & ")")
 
 
         End If
