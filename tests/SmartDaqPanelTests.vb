@@ -111,6 +111,33 @@ Public Class SmartDaqPanelTests
         End Try
     End Sub
 
+    ' In a domain of its own, patched as the launcher patches the programs' domain, SmartDAQ starts
+    ' afresh: its frames are read on the scale it starts with.
+    <Fact>
+    Public Sub DebugPortReadsATypedFrameInVoltsFromTheStart()
+        Dim fresh As AppDomain = AppDomain.CreateDomain("SmartDAQ", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Dim launcher As String = AppDomain.CurrentDomain.GetAssemblies().First(Function(a) a.GetName().Name = "Launcher").Location
+        Try
+            fresh.CreateInstanceFromAndUnwrap(launcher, "Launcher.SerialPatches").Install(IO.Path.GetDirectoryName(launcher))
+            fresh.DoCallBack(AddressOf TypeAFrameOnTheDebugPort)
+            Assert.Equal(2.502, CDbl(fresh.GetData("volts")), 3)
+        Finally
+            AppDomain.Unload(fresh)
+        End Try
+    End Sub
+
+    Private Shared Sub TypeAFrameOnTheDebugPort()
+        Dim form As Global.SmartDAQ.Form1 = SmartDaqForm.Shown()
+        form.cboPort.Text = "Dbg12"
+        form.cmdConnect.PerformClick()
+        form.cmdDbgUnlock.PerformClick()
+        form.cbaA0.Checked = True
+        form.cmdRun.PerformClick()
+        form.txtTxCommand.Text = "<TT0r:a0200>"
+        form.cmdDebugTx.PerformClick()
+        AppDomain.CurrentDomain.SetData("volts", Module_Functions.sgLatestADC(0))
+    End Sub
+
     <Fact>
     Public Sub PowerSavingGoesThroughKernel32()
         PowerManager.PowerSaveOff()

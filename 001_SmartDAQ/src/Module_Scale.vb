@@ -3,7 +3,7 @@ Module Module_Scale
     ' ***********************************
     ' *** Y axis scale and trigger adjust
     ' ***********************************
-    Public adc_resolution As Integer                ' 10 or 12 bit, from the device id
+    Public adc_resolution As Integer = 10           ' 10 or 12 bit, from the device id
     Public DoubleMaxValue, DoubleMinValue As Double ' top and bottom of the Y axis [V]
     Public MinMaxOffsetValue As Double              ' DoubleMaxValue - DoubleMinValue
     Public LabelVoltage(5) As System.Windows.Forms.Label
