@@ -26,10 +26,13 @@ Public Class SmartDaqBoardTests
     End Sub
 
     <Fact>
-    Public Sub NoBoardAndNoPortAreReported()
+    Public Sub NoBoardAndNoPortAreReportedAndTheNextConnectFindsTheBoard()
         silent = True
         Assert.Equal({"Device not found!", "Please reconnect"}, Connect())
-        form.SerialPort1.Close()
+        silent = False
+        Assert.Empty(Connect())
+        Assert.Equal("iCP12 v1.3 (USB Mode)", form.lblModel.Text)
+        Disconnect()
         form.cboPort.Text = "/dev/ttyNone"
         Assert.Equal({"Port /dev/ttyNone is unavailable"}, Answering(Sub() form.cmdConnect.PerformClick()))
     End Sub
@@ -78,6 +81,43 @@ Public Class SmartDaqBoardTests
         Assert.Equal(1.251, Module_Functions.sgVolt(1)(9), 3)
         form.cmdRun.PerformClick()
         Assert.Contains("(TT0d)", Sent(500))
+    End Sub
+
+    <Fact>
+    Public Sub ABadActualVddIsRefusedBeforeTheRunChangesAnything()
+        Connect()
+        form.cbaA0.Checked = True
+        Sent(300)
+        form.txtActualVdd.Text = "9.9"
+        Assert.Equal({"Invalid Value!"}, Answering(Sub() form.cmdRun.PerformClick()))
+        Assert.Equal("Run", form.cmdRun.Text)
+        Assert.True(form.gbSignal.Enabled)
+        Assert.True(form.cbaA0.Enabled)
+        form.txtActualVdd.Text = "5.0"
+        RunAt50mSec()
+        Assert.Equal("(PPAw:aiiixixx)(PPBw:xxixxxxx)(ACMe:a)(PCMe)(TT0t:050m)(TT0r)", Sent(500))
+    End Sub
+
+    ' The stream's unfinished last frame is kept for the next chunk; text that Run or an overrun
+    ' discards takes it along, so the text after is not joined to it.
+    <Fact>
+    Public Sub AFramePieceGoesWithTheTextThatRunOrAnOverrunDiscards()
+        Const frame As String = "<TT0r:A0000|B0000|C0000|a0200>"
+        Connect()
+        form.cbaA0.Checked = True
+        RunAt50mSec()
+        board.Reply(frame & frame & frame & "<TT0r:A0000|B00")
+        Assert.True(BoardPty.Pump(Function() Module_Functions.data_cnt >= 3, 3000))
+        board.Reply("00|C0000|a0200>" & frame & frame & frame)
+        Assert.True(Threading.SpinWait.SpinUntil(Function() Module_Functions.rcvQ.Count > 0, 3000))
+        form.cmdRun.PerformClick()                                       ' Stop and Run at once,
+        form.cmdRun.PerformClick()                                       ' before that chunk is read
+        board.Reply("0|C0000|a0200>" & frame & frame & frame)
+        Assert.True(BoardPty.Pump(Function() Not Module_Graph.Run_Start, 3000))
+        form.DataUpdate("<TT0r:A0000|B00")
+        form.DataUpdate(New String("0"c, 12480))
+        form.DataUpdate("0|C0000|a0200>" & frame)
+        Assert.Equal(2.502, Module_Functions.sgLatestADC(0), 3)
     End Sub
 
     <Fact>

@@ -226,6 +226,8 @@ Partial Public Class Form1
         ' Timers stop first so Timer1 cannot rescan or touch the port while it is being closed.
         Timer1.Enabled = False
         Timer2.Enabled = False
+        ' The queued text is left unparsed, so the unfinished frame kept from it goes too.
+        rxBuf_temp = ""
 
         Try
             'remaining data in the buffer

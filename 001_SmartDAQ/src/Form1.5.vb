@@ -410,6 +410,7 @@ Partial Public Class Form1
         If Len(Buffer) >= 12480 Then
             ErrCount1 = ErrCount1 + 1
             Buffer = ""
+            rxBuf_temp = ""
             Log_start = 1
             ClearAllSignalBuffer()
             If btRecordData.Text = "Stop" Then

@@ -442,6 +442,8 @@ CompleteConnect:
 
         Exit Sub
 ErrorHandle:
+        ' The port is closed so that the next click connects again.
+        SerialPort1.Close()
         MsgBox("Please reconnect", MsgBoxStyle.Critical, "Error Message:")
         Me.cmdConnect.Enabled = True
 

@@ -567,9 +567,17 @@ errHandler:
                 End If
             Next
 
-            ' Leaves before any run state or control is changed.
+            ' Both checks leave before any run state or control is changed.
             If temp1 = False Then
                 MessageBox.Show("No analog pin is selected.", "Notification")
+                Exit Sub
+            End If
+
+            ' *** Interpolate the actual supply voltage ***
+            Dim xTextBox As System.Windows.Forms.TextBox = Form1.txtActualVdd
+            Dim temp1Status As Object = CheckValidValue(xTextBox.Text, 5, 0)
+
+            If temp1Status = 0 Then
                 Exit Sub
             End If
 
@@ -581,6 +589,7 @@ errHandler:
 
             ' Clear the rxBuf buffer
             rcvQ.Clear()
+            rxBuf_temp = ""
 
             trigger_ready = 0
 
@@ -601,14 +610,6 @@ errHandler:
             For i = 0 To 5
                 cbaPinAnalog(i).Enabled = False
             Next
-
-            ' *** Interpolate the actual supply voltage ***
-            Dim xTextBox As System.Windows.Forms.TextBox = Form1.txtActualVdd
-            Dim temp1Status As Object = CheckValidValue(xTextBox.Text, 5, 0)
-
-            If temp1Status = 0 Then
-                Exit Sub
-            End If
 
             ActualVdd = CDbl(Form1.txtActualVdd.Text)
 
