@@ -126,7 +126,7 @@ Public Class SmartDaqBoardTests
         form.cbaA0.Checked = True
         form.txtTriggerVolt.Text = "2.500"
         form.cbOnTrigger.Checked = True
-        form.cboTrigger.SelectedItem = ChrW(&H2191)                     ' rising
+        form.cboTrigger.SelectedItem = CStr(ChrW(&H2191))               ' rising
         RunAt50mSec()
         For Each level As Integer In {100, 300, 400, 200, 100, 400, 300, 200}
             board.Reply(String.Format("<TT0r:A0000|B0000|C0000|a{0:X4}>", level))
