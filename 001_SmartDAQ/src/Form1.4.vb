@@ -232,6 +232,8 @@ Partial Public Class Form1
         Try
             'remaining data in the buffer
             If SerialPort1.IsOpen Then
+                ' A running run is stopped first, as Disconnect does, so no frames are parsed while closing.
+                If cmdRun.Text = "Stop" Then RunSignal()
                 ' These commands go to the device before the port closes.
                 Call SerialComm("(PCMd)")
                 Call SerialComm("(ACMd)")
