@@ -35,6 +35,17 @@ Public Class IoControlTests
     End Sub
 
     <Fact>
+    Public Sub APortThatCannotBeOpenedIsReportedAndAReadAfterDisconnectFindsNothing()
+        form.cmdConnect.PerformClick()
+        ' the port's own read, as it runs when Disconnect closes the port under it
+        GetType(ioControl.Form1).GetMethod("SerialPort1_DataReceived", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form.SerialPort1, Nothing})
+        form.cboPort.Text = "/dev/ttyNone"
+        Assert.Equal({"Port /dev/ttyNone is unavailable"}, Answering(Sub() form.cmdConnect.PerformClick()))
+        Assert.Equal("Connect", form.cmdConnect.Text)
+        Assert.True(form.cboPort.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub PinTypeThenStatusSendOutputThenHigh()
         board.Received()
         form.cmdTypeA0.PerformClick()
@@ -58,6 +69,13 @@ Public Class IoControlTests
         form.dataUpdate("0000011>")
         Assert.Equal("Low", form.cmdStatusC0.Text)
         Assert.Equal("High", form.cmdStatusC7.Text)
+        ' one read with several replies, the last still unfinished
+        form.dataUpdate("<PPAr:00000000><PPBr:11000000><PPCr:1")
+        Assert.Equal("Low", form.cmdStatusA1.Text)
+        Assert.Equal("High", form.cmdStatusB0.Text)
+        Assert.Equal("Low", form.cmdStatusC0.Text)
+        form.dataUpdate("0000000>")
+        Assert.Equal("High", form.cmdStatusC0.Text)
     End Sub
 
     <Fact>
@@ -68,6 +86,8 @@ Public Class IoControlTests
         Assert.Contains("(AA0r)", board.Received(300) & board.Received(300))
         board.Reply("<AA0r:000512>")
         Assert.True(BoardPty.Pump(Function() form.cmdStatusA0.Text = "2.50V", 3000), form.cmdStatusA0.Text)
+        form.dataUpdate("<AA0r:0005?2>")                                ' a garbled reading is passed over
+        Assert.Equal("2.50V", form.cmdStatusA0.Text)
         Assert.Equal("Analog", form.cmdTypeA0.Text)
     End Sub
 

@@ -65,10 +65,15 @@ Public Class Form1
 
         Else
             ' PortName has to be set before Open. SerialPort refuses a new name while the port is
-            ' open.
-            SerialPort1.PortName = cboPort.Text
-            SerialPort1.ReadTimeout = 500
-            SerialPort1.Open()
+            ' open. With no port chosen, or one that is busy or gone, the form stays disconnected.
+            Try
+                SerialPort1.PortName = cboPort.Text
+                SerialPort1.ReadTimeout = 500
+                SerialPort1.Open()
+            Catch ex As Exception
+                MsgBox("Port " & cboPort.Text & " is unavailable", MsgBoxStyle.Critical, "Error Message:")
+                Exit Sub
+            End Try
             cboPort.Enabled = False
             gbPin.Enabled = True
             gbPort.Enabled = True
@@ -90,16 +95,21 @@ Public Class Form1
 
         ' ReadExisting takes the bytes here on the worker thread. BeginInvoke then queues
         ' dataUpdate on the UI thread, so all the parse fields and controls are touched from one
-        ' thread only, in arrival order.
-        Me.BeginInvoke(New StringSubPointer(AddressOf dataUpdate), New Object() {SerialPort1.ReadExisting()})
+        ' thread only, in arrival order. A port that Disconnect has just closed has nothing left to
+        ' read.
+        Try
+            Me.BeginInvoke(New StringSubPointer(AddressOf dataUpdate), New Object() {SerialPort1.ReadExisting()})
+        Catch ex As InvalidOperationException
+        End Try
 
     End Sub
     ''' <summary>
     ''' Collects characters into rxBuf from '&lt;' to '&gt;' and then decodes the frame. rxBuf(0) is
     ''' '&lt;', indices 1 to 4 are the command, and data starts at index 6. When one chunk holds
-    ''' several frames, each '&lt;' restarts the buffer, so only the last frame gets decoded.
+    ''' several frames, each is decoded at its '&gt;' and the rest of the chunk is read after it.
     ''' </summary>
     Public Sub dataUpdate(ByVal Buffer As String)
+        Dim rest As String = ""
         For i As Int16 = 1 To Len(Buffer)
             c = Asc(Mid(Buffer, i, 1))
             ' Codes 1 to 125 are kept. Zero and anything from 126 up is dropped without moving the
@@ -110,8 +120,8 @@ Public Class Form1
                 If Chr(c) = "<" Then
                     buf_cnt = 0
                 End If
-                ' The '>' is stored too. Characters after it in the same chunk keep filling the
-                ' buffer until the next '<'.
+                ' The '>' is stored too, and the frame is decoded before the rest of the chunk is
+                ' read.
                 If Chr(c) = ">" Then
                     rx_set = 1
                 End If
@@ -121,11 +131,14 @@ Public Class Form1
                     rxBuf(buf_cnt) = c
                     buf_cnt += 1
                 End If
+                If rx_set = 1 Then
+                    rest = Mid(Buffer, i + 1)
+                    Exit For
+                End If
             End If
         Next
 
-        ' Checked only after the whole chunk is scanned. A frame still missing its '>' waits for
-        ' the next read.
+        ' A frame still missing its '>' waits for the next read.
         If rx_set = 1 Then            ' We have a complete data set
 
             rx_set = 0
@@ -259,9 +272,9 @@ Public Class Form1
                     cmdStatusC7.BackColor = Color.Lime
                 End If
 
-            ElseIf Chr(rxBuf(1)) = "A" And Chr(rxBuf(2)) = "A" And Chr(rxBuf(4)) = "r" Then
+            ElseIf Chr(rxBuf(1)) = "A" And Chr(rxBuf(2)) = "A" And Chr(rxBuf(4)) = "r" And IsNumeric(Chr(rxBuf(8)) & Chr(rxBuf(9)) & Chr(rxBuf(10)) & Chr(rxBuf(11))) Then
                 ' The four digits at indices 8 to 11 are joined into a string and converted to
-                ' Int16 implicitly. They must form a number, or the conversion throws.
+                ' Int16 implicitly. A reply whose four slots are no number is passed over.
                 Dim value As Int16
                 value = Chr(rxBuf(8)) & Chr(rxBuf(9)) & Chr(rxBuf(10)) & Chr(rxBuf(11))
                 ' Index 3 carries the channel digit. The command is only checked at indices 1, 2
@@ -286,13 +299,14 @@ Public Class Form1
                     cmdStatusA5.Text = Format(value * 5 / 1024, "0.00") & "V"
                 End If
 
-            ElseIf Chr(rxBuf(1)) = "A" And Chr(rxBuf(2)) = "B" And Chr(rxBuf(3)) = "2" And Chr(rxBuf(4)) = "r" Then
+            ElseIf Chr(rxBuf(1)) = "A" And Chr(rxBuf(2)) = "B" And Chr(rxBuf(3)) = "2" And Chr(rxBuf(4)) = "r" And IsNumeric(Chr(rxBuf(8)) & Chr(rxBuf(9)) & Chr(rxBuf(10)) & Chr(rxBuf(11))) Then
                 ' B2 has its own command, so the channel digit is part of the match here.
                 Dim value As Int16
                 value = Chr(rxBuf(8)) & Chr(rxBuf(9)) & Chr(rxBuf(10)) & Chr(rxBuf(11))
                 cmdStatusB2.Text = Format(value * 5 / 1024, "0.00") & "V"
             End If
         End If
+        If rest <> "" Then dataUpdate(rest)
     End Sub
 
     '=============================================================================================
