@@ -76,6 +76,15 @@ Public Class PwmGeneratorTests
     End Sub
 
     <Fact>
+    Public Sub APortThatCannotBeOpenedIsReportedAndLeavesTheFormDisconnected()
+        form.cmdConnect.PerformClick()
+        form.cboPort.Text = "/dev/ttyNone"
+        Assert.Equal({"Port /dev/ttyNone is unavailable"}, Answering(Sub() form.cmdConnect.PerformClick()))
+        Assert.Equal("Connect", form.cmdConnect.Text)
+        Assert.True(form.cboPort.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub CommandLinesGoOutAsTyped()
         board.Received()
         form.txtLine1.Text = "(RB41)"

@@ -31,9 +31,15 @@ Public Class Form1
 
             cmdConnect.Text = "Connect"
         Else '// connect com port
-            SerialPort1.PortName = cboPort.Text
-            SerialPort1.ReadTimeout = 500
-            SerialPort1.Open()
+            ' With no port chosen, or one that is busy or gone, the form stays disconnected.
+            Try
+                SerialPort1.PortName = cboPort.Text
+                SerialPort1.ReadTimeout = 500
+                SerialPort1.Open()
+            Catch ex As Exception
+                MsgBox("Port " & cboPort.Text & " is unavailable", MsgBoxStyle.Critical, "Error Message:")
+                Exit Sub
+            End Try
 
             '// update button caption
             cboPort.Enabled = False
@@ -58,8 +64,12 @@ Public Class Form1
     End Sub
     Private Sub SerialPort1_DataReceived(ByVal sender As System.Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         ' DataReceived runs off the UI thread, so the text read here is handed to the form thread
-        ' before any control is touched.
-        Me.BeginInvoke(New StringSubPointer(AddressOf dataUpdate), SerialPort1.ReadExisting)
+        ' before any control is touched. A port that Disconnect has just closed has nothing left
+        ' to read.
+        Try
+            Me.BeginInvoke(New StringSubPointer(AddressOf dataUpdate), SerialPort1.ReadExisting)
+        Catch ex As InvalidOperationException
+        End Try
     End Sub
     ''' <summary>
     ''' Bytes from "&lt;" onward are kept, with "&lt;" itself at index 0. A reply is parsed once
