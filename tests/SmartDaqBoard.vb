@@ -22,6 +22,7 @@ Public MustInherit Class SmartDaqBoard
         For Each box As CheckBox In {form.cbaB2, form.cbaA5, form.cbaA3, form.cbaA2, form.cbaA1, form.cbaA0}
             box.Checked = False
         Next
+        form.txtTriggerVolt.Text = "0.000"
         form.cbOnTrigger.Checked = False
         If form.cmdSamplingMode.Text = "Single" Then form.cmdSamplingMode.PerformClick()
         form.txtWidthScale.Text = "2"

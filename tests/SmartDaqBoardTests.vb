@@ -66,9 +66,11 @@ Public Class SmartDaqBoardTests
     <Fact>
     Public Sub AnalogBoxesSelectChannelsAndRunStreamsTheGraph()
         Connect()
-        form.cbaA0.Checked = True
+        form.cmdTypeA5.PerformClick()
+        form.cbaA0.Checked = True                                        ' A5, above it, is an input again
         form.cbaA1.Checked = True
-        Assert.Equal("(ACMe:a)(ACMe:ab)", Sent(500))
+        Assert.Equal("(RA5o)(RA5i)(ACMe:a)(ACMe:ab)", Sent(500))
+        Assert.False(form.cmdStatusA5.Enabled)
         Assert.Equal({"A0", "A1"}, form.cboTriggerChannel.Items.Cast(Of String)())
         Assert.True(form.txtA1_Graph.Visible)
         RunAt50mSec()
@@ -79,6 +81,8 @@ Public Class SmartDaqBoardTests
         Assert.True(BoardPty.Pump(Function() Module_Functions.data_cnt >= 10, 3000))
         Assert.Equal(0.978, Module_Functions.sgVolt(0)(2), 3)           ' 200 of 1023 at 5 V
         Assert.Equal(1.251, Module_Functions.sgVolt(1)(9), 3)
+        form.DataUpdate("<TT0r:A0000|B0000|C0000|f0100|a0300>")           ' a channel it does not know
+        Assert.Equal(3.754, Module_Functions.sgLatestADC(0), 3)
         form.cmdRun.PerformClick()
         Assert.Contains("(TT0d)", Sent(500))
     End Sub
@@ -139,6 +143,24 @@ Public Class SmartDaqBoardTests
         Assert.True(BoardPty.Pump(Function() Module_Functions.data_cnt >= 52, 1000), Module_Functions.data_cnt.ToString())
         Dim shown As Integer()() = If(Module_Graph.graph_mode = 2, Module_Functions.sgTemp, Module_Functions.sg)
         Assert.NotEqual(-9999, shown(0)(49))                             ' the held pre-trigger trace
+    End Sub
+
+    <Fact>
+    Public Sub ATriggerBoxLeftHoldingNoNumberStopsNeitherTheTriggerNorThePlot()
+        Connect()
+        form.cbaA0.Checked = True
+        form.txtTriggerVolt.Text = "x"
+        Assert.Equal({"Invalid Value!"}, Answering(Sub() form.cbOnTrigger.Checked = True))
+        Assert.True(form.txtTriggerVolt.Enabled)                         ' still open to typing
+        form.cboTrigger.SelectedItem = CStr(ChrW(&H2191))               ' rising
+        RunAt50mSec()
+        form.txtTriggerVolt.Text = "-"
+        form.DataUpdate("<TT0r:A0000|B0000|C0000|a0200>")
+        Assert.Equal("0", form.txtTriggerVolt.Text)
+        form.txtTriggerVolt.Text = "-"
+        Module_Graph.PlotGraph()
+        Press(form.btTriggerInc)
+        Assert.Equal("0.100", form.txtTriggerVolt.Text)
     End Sub
 
     <Fact>

@@ -380,10 +380,14 @@ Partial Public Class Form1
         Dim Buffer As String
 
         ' Data is read here only while checksum_ena is 0; otherwise it stays in the port's input
-        ' buffer. This event runs off the UI thread, so it only queues raw text for Timer2_Tick.
+        ' buffer. This event runs off the UI thread, so it only queues raw text for Timer2_Tick. A
+        ' port that Disconnect has just closed has nothing left to read.
         If checksum_ena = 0 Then
-            Buffer = SerialPort1.ReadExisting
-            rcvQ.Enqueue(Buffer)
+            Try
+                Buffer = SerialPort1.ReadExisting
+                rcvQ.Enqueue(Buffer)
+            Catch ex As InvalidOperationException
+            End Try
         End If
     End Sub
 

@@ -242,6 +242,9 @@ Partial Public Class Form1
                     m = 1
                 Case "C"
                     m = 2
+                Case Else
+                    ' A record of any other channel is passed over.
+                    rx_cnt = rx_cnt + 6
             End Select
             ' Digital records (A-C) carry one byte in the last two hex digits and move rx_cnt on
             ' by one record.
@@ -354,8 +357,8 @@ Partial Public Class Form1
                 ProcessAdcSignal()
                 n = sgLatestADC(tr_chnl)
 
-                If txtTriggerVolt.Text = "" Then
-                    ' An empty threshold becomes 0 so that CDbl below does not throw.
+                If Not IsNumeric(txtTriggerVolt.Text) Then
+                    ' An empty or non-numeric threshold becomes 0 so that CDbl below does not throw.
                     txtTriggerVolt.Text = 0
                 End If
 

@@ -454,10 +454,13 @@ Partial Public Class Form1
 
     Private Sub SaveGraph()
         Dim tmpGraph As System.Drawing.Image
+        Dim copied As Bitmap = copyRect(PictureBox1)
 
-        tmpGraph = CType(copyRect(PictureBox1).Clone(), System.Drawing.Image)
+        tmpGraph = CType(copied.Clone(), System.Drawing.Image)
 
         tmpGraph.Save(SaveGraphname, System.Drawing.Imaging.ImageFormat.Jpeg)
+        tmpGraph.Dispose()
+        copied.Dispose()
 
     End Sub
     ''' <summary>
@@ -487,10 +490,11 @@ Partial Public Class Form1
         ' release GDI handles and free resources
         graphicObj1.ReleaseHdc(srcHdc)
         ' Both device contexts must be released before the Graphics objects are disposed. The
-        ' clone taken above keeps the image after g is gone.
+        ' clone taken above keeps the image after g and bm are gone.
         g.ReleaseHdc(destHdc)
         graphicObj1.Dispose()
         g.Dispose()
+        bm.Dispose()
 
         ' return res Bitmap
         Return res

@@ -226,12 +226,12 @@ errHandler:
 
         Dim triggerColor As Color = Color.SkyBlue
 
-        If cbOnTrigger.Checked = True Then
+        ' The trigger line is left out while the trigger box holds no number.
+        If cbOnTrigger.Checked = True And IsNumeric(txtTriggerVolt.Text) Then
 
             volt_value = CDbl(txtTriggerVolt.Text)
             ' Fraction of the volt range, e.g. a range of 0 to 5 with a 2.5 trigger gives 0.5 and
-            ' a y near mid-height. The text must be numeric, because this method has no error
-            ' handler.
+            ' a y near mid-height.
             scaleHeight = (volt_value - DoubleMinValue) / (DoubleMaxValue - DoubleMinValue)
             y4_Avolt = CInt((1 - scaleHeight) * PictureBox_height) + 1
 
@@ -293,11 +293,10 @@ errHandler:
         ' PictureBox1.Image, so a repaint shows the image last set by ClearGraph.
         g.DrawImage(image, New Point(0, 0))
 
-        image = Nothing 'Release the buffer
-        g = Nothing 'Release the buffer
-
         dr.Dispose()
         GridPen.Dispose()
+        image.Dispose() 'Release the buffer
+        g.Dispose() 'Release the buffer
 
     End Sub
 
@@ -332,7 +331,7 @@ errHandler:
         ' ********************************************************************
         ' ******** Plot trigger line if the trigger is turned ON *************
         ' ********************************************************************
-        If cbOnTrigger.Checked = True Then
+        If cbOnTrigger.Checked = True And IsNumeric(txtTriggerVolt.Text) Then
 
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             GridPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid

@@ -481,9 +481,12 @@ Module Module_Ports
         'Reset digital pins above top analog channel
         If AnalogMaxChannel < 5 Then
             For i = AnalogMaxChannel + 1 To 5
+                ' An output pin is set back to input on the device too.
+                If cmdPinType(i).Text = "Output" Then TxCommandBuffer("R" & pinName(i) & "i")
                 cmdPinType(i).Text = "Input"
                 pinType(i) = cmdPinType(i).Text
                 cmdPinType(i).Enabled = True
+                cmdPinStatus(i).Enabled = False
                 cmdPinStatus(i).Text = "Low"
                 cmdPinStatus(i).BackColor = Color.Lime
             Next i
@@ -609,20 +612,23 @@ Module Module_Ports
         doc.XmlResolver = Nothing
         Dim fs As New FileStream(My.Application.Info.DirectoryPath & "\Settings.xml", FileMode.Open, FileAccess.Read)
         Dim n As Integer
-        doc.Load(fs)
-        Dim xmlnode As XmlNodeList
-        ' Pin elements are matched in document order to indices 0–12. The file needs at least 13
-        ' Pin elements, each with two or more child nodes. Fewer of either throws during the loop.
-        xmlnode = doc.GetElementsByTagName("Pin")
+        Try
+            doc.Load(fs)
+            Dim xmlnode As XmlNodeList
+            ' Pin elements are matched in document order to indices 0–12. The file needs at least
+            ' 13 Pin elements, each with two or more child nodes. Fewer of either throws during the
+            ' loop, and the file is still closed.
+            xmlnode = doc.GetElementsByTagName("Pin")
 
-        For n = 0 To 12
-            xmlnode(n).ChildNodes.Item(0).InnerText.Trim()
-            ' The second child's trimmed text becomes the name shown for pin n.
-            txtPinName(n).Text = xmlnode(n).ChildNodes.Item(1).InnerText.Trim()
-        Next
-
-        fs.Close()
-        fs.Dispose()
+            For n = 0 To 12
+                xmlnode(n).ChildNodes.Item(0).InnerText.Trim()
+                ' The second child's trimmed text becomes the name shown for pin n.
+                txtPinName(n).Text = xmlnode(n).ChildNodes.Item(1).InnerText.Trim()
+            Next
+        Finally
+            fs.Close()
+            fs.Dispose()
+        End Try
 
 
     End Sub

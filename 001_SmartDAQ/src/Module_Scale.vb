@@ -60,7 +60,9 @@ Module Module_Scale
 
     ' Steps the trigger voltage within 0..5 V and redraws the graph with its mark.
     Public Sub ChangeTriggerValue(ByVal sender As Object)
-        Dim volt As Double = CDbl(txtTriggerVolt.Text)
+        Dim volt As Double
+        ' A box that holds no number steps from 0, as the trigger reads it.
+        If IsNumeric(txtTriggerVolt.Text) Then volt = CDbl(txtTriggerVolt.Text)
         If sender Is Form1.btTriggerInc Then
             volt = Math.Min(5, volt + VoltStep * OffsetCoefficient)
         Else
