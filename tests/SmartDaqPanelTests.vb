@@ -47,6 +47,9 @@ Public Class SmartDaqPanelTests
             Module_Ports.PortName_initialize()                           ' as the next start does
             Assert.Equal("Temp", form.txtA0.Text)
             Assert.Equal("Door", form.txtC7.Text)
+            IO.File.WriteAllText(settings, "<Table><Pin>")                ' a damaged file
+            Module_Ports.PortName_initialize()
+            Assert.Equal("Temp", form.txtA0.Text)
         Finally
             IO.File.Delete(settings)
             For i As Integer = 0 To 12

@@ -616,8 +616,7 @@ Module Module_Ports
             doc.Load(fs)
             Dim xmlnode As XmlNodeList
             ' Pin elements are matched in document order to indices 0–12. The file needs at least
-            ' 13 Pin elements, each with two or more child nodes. Fewer of either throws during the
-            ' loop, and the file is still closed.
+            ' 13 Pin elements, each with two or more child nodes.
             xmlnode = doc.GetElementsByTagName("Pin")
 
             For n = 0 To 12
@@ -625,6 +624,8 @@ Module Module_Ports
                 ' The second child's trimmed text becomes the name shown for pin n.
                 txtPinName(n).Text = xmlnode(n).ChildNodes.Item(1).InnerText.Trim()
             Next
+        Catch ex As Exception
+            ' A damaged file, or one with fewer pins, leaves the names it does not give as they are.
         Finally
             fs.Close()
             fs.Dispose()
