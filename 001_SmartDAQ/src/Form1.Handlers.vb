@@ -11,7 +11,7 @@ Partial Public Class Form1
         Dim ADC_String As String
         ' Four characters of the frame, offset by rx_cnt, become a VB hex literal for CInt.
         ' Example: "03FF" gives 1023.
-        ADC_String = "&H" & CStr(rxBuf(7 + rx_cnt)) & CStr(rxBuf(8 + rx_cnt)) & CStr(rxBuf(9 + rx_cnt)) & CStr(rxBuf(10 + rx_cnt)) 'ADC number
+        ADC_String = "&H" & rxBuf(7 + rx_cnt) & rxBuf(8 + rx_cnt) & rxBuf(9 + rx_cnt) & rxBuf(10 + rx_cnt) 'ADC number
 
         Dim ADC_Value As Integer
         ADC_Value = CInt(ADC_String)    '16bit raw data
@@ -81,7 +81,7 @@ Partial Public Class Form1
 
         ' Position 5 is now the character right after the four digits just read. ">" there ends
         ' the set of channels for one time step.
-        If CStr(rxBuf(5 + rx_cnt)) = ">" Then
+        If rxBuf(5 + rx_cnt) = ">" Then
             ' The time step advances only once every channel in the set has been read.
             data_cnt = data_cnt + 1
 
@@ -263,7 +263,6 @@ Partial Public Class Form1
 
 
     Private Sub cmdConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConnect.Click
-        Dim cmd_str As String
 
         ' Blocks a second click while the handshake runs.
         Me.cmdConnect.Enabled = False
@@ -306,7 +305,7 @@ Partial Public Class Form1
             inputstr = SerialPort1.ReadExisting()
             adc_resolution = 10
             signal_strength = 100
-            Me.lblMissData.Text = CStr(0)
+            Me.lblMissData.Text = "0"
             device_id_label = ""
 
             Threading.Thread.Sleep(100)
@@ -349,8 +348,7 @@ Partial Public Class Form1
                 ' Set before the first SerialComm so every wireless command carries the "+XXSS"
                 ' suffix.
                 checksum_ena = 1
-                cmd_str = "(ZDMw:2)"
-                SerialComm(cmd_str)     'Confirm Wireless Mode for Ack radio
+                SerialComm("(ZDMw:2)")     'Confirm Wireless Mode for Ack radio
                 'Remove mSec Unit
                 cboSeconds.Items.Clear()
                 cboSeconds.Text = "Sec"
@@ -361,19 +359,16 @@ Partial Public Class Form1
                 Me.gbStatus.Enabled = True
             End If
 
-            cmd_str = "(ZMDr)"
-            SerialComm(cmd_str)
+            SerialComm("(ZMDr)")
 
             ' Only the reply to (ZMDr) decides whether a device is present. Failures of later
             ' commands are not checked.
             If rxData_err = 0 Then
                 'MODE = Read Device Info 
-                cmd_str = "(ZIDr)"
-                SerialComm(cmd_str)
+                SerialComm("(ZIDr)")
 
                 'Read FW-Version
-                cmd_str = "(ZFWr)"
-                SerialComm(cmd_str)
+                SerialComm("(ZFWr)")
                 ' ProcessCommand has warned of a firmware older than 1.3: the connection ends here.
                 If sw_version <> "" AndAlso sw_version < 1.3 Then
                     SerialPort1.Close()
@@ -382,42 +377,32 @@ Partial Public Class Form1
 
                 Threading.Thread.Sleep(10)
 
-                cmd_str = "(PCMd)"          'Change P1.2 to Analog Input Mode
-                SerialComm(cmd_str)
+                SerialComm("(PCMd)")          'Change P1.2 to Analog Input Mode
 
-                cmd_str = "(ACMd)"          'Disable 6 channel mode
-                SerialComm(cmd_str)
+                SerialComm("(ACMd)")          'Disable 6 channel mode
 
-                cmd_str = "(TT0d)"          'Disable Ext trigger pin
-                SerialComm(cmd_str)
+                SerialComm("(TT0d)")          'Disable Ext trigger pin
 
                 txBufStr = ""
                 Threading.Thread.Sleep(10)
-                cmd_str = "(PPAw:iiiixixx)"    'Configure Port A
-                SerialComm(cmd_str)
+                SerialComm("(PPAw:iiiixixx)")    'Configure Port A
 
-                cmd_str = "(PPBw:iiix00xx)"    'Configure Port B
-                SerialComm(cmd_str)
+                SerialComm("(PPBw:iiix00xx)")    'Configure Port B
 
-                cmd_str = "(PPCw:iiixxxii)"    'Configure Port C
-                SerialComm(cmd_str)
+                SerialComm("(PPCw:iiixxxii)")    'Configure Port C
 
                 Threading.Thread.Sleep(10)
-                cmd_str = "(RB50)"          'Red LED Default Off
-                SerialComm(cmd_str)
+                SerialComm("(RB50)")          'Red LED Default Off
 
                 'Let the board sends data without request
-                cmd_str = "(AVPd)"
-                SerialComm(cmd_str)
+                SerialComm("(AVPd)")
 
-                cmd_str = "(PUBd)"
-                SerialComm(cmd_str)
+                SerialComm("(PUBd)")
 
                 cmdPullUp.Text = "Enable"
 
                 'Form Variables are initialized in this TxCommand
-                cmd_str = "PCMe"
-                TxCommandBuffer(cmd_str)
+                TxCommandBuffer("PCMe")
 
                 Me.cmdConnect.Text = "Disconnect"
 
@@ -623,29 +608,23 @@ ErrorHandle:
     End Sub
 
     Private Sub cmdRedLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRedLED.Click
-        Dim cmd_str As String
         If cmdRedLED.Text = "Off" Then
             cmdRedLED.Text = "On"
-            cmd_str = "RB51"
-            TxCommandBuffer(cmd_str)
+            TxCommandBuffer("RB51")
         Else
             cmdRedLED.Text = "Off"
-            cmd_str = "RB50"
-            TxCommandBuffer(cmd_str)
+            TxCommandBuffer("RB50")
         End If
 
     End Sub
 
     Private Sub cmdGrnLED_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGrnLED.Click
-        Dim cmd_str As String
         If cmdGrnLED.Text = "Off" Then
             cmdGrnLED.Text = "On"
-            cmd_str = "RB41"
-            TxCommandBuffer(cmd_str)
+            TxCommandBuffer("RB41")
         Else
             cmdGrnLED.Text = "Off"
-            cmd_str = "RB40"
-            TxCommandBuffer(cmd_str)
+            TxCommandBuffer("RB40")
         End If
     End Sub
 

@@ -208,14 +208,14 @@ Partial Public Class Form1
 
         '-----------------------------------
         logStartTime.ShowUpDown = True
-        logStartTime.Format() = DateTimePickerFormat.Custom
+        logStartTime.Format = DateTimePickerFormat.Custom
         ' The 12-hour format with AM/PM shows only the time, but Value still holds the full date
         ' from Now.
         logStartTime.CustomFormat = "hh:mm tt"
         logStartTime.Value = Now
         '-----------------------------------
         logEndTime.ShowUpDown = True
-        logEndTime.Format() = DateTimePickerFormat.Custom
+        logEndTime.Format = DateTimePickerFormat.Custom
         logEndTime.CustomFormat = "hh:mm tt"
         logEndTime.Value = Now
 

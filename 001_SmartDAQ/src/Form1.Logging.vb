@@ -586,22 +586,18 @@ Partial Public Class Form1
     End Sub
 
     Private Sub cmdPullUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPullUp.Click
-        Dim cmd As String
 
         If cmdPullUp.Text = "Enable" Then
             cmdPullUp.Text = "Disable"
 
             ' The enable command is sent before the pull-up bit pattern is written.
-            cmd = "PUBe"
-            TxCommandBuffer(cmd)
+            TxCommandBuffer("PUBe")
 
-            cmd = "PUBw:11111111"
-            TxCommandBuffer(cmd)
+            TxCommandBuffer("PUBw:11111111")
 
         Else
             cmdPullUp.Text = "Enable"
-            cmd = "PUBd"
-            TxCommandBuffer(cmd)
+            TxCommandBuffer("PUBd")
         End If
 
     End Sub
@@ -679,17 +675,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub cbVref_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbVref.CheckedChanged
-        Dim cmd As String
 
         If cbVref.Checked Then
             txtVDDlabel.Text = "RA3 Vref   [V]:"
             txtActualVdd.Text = "4.096"
-            cmd = "AVPe"
-            Module_Functions.TxCommandBuffer(cmd)
+            Module_Functions.TxCommandBuffer("AVPe")
         Else
             txtVDDlabel.Text = "Actual VDD [V]:"
-            cmd = "AVPd"
-            Module_Functions.TxCommandBuffer(cmd)
+            Module_Functions.TxCommandBuffer("AVPd")
             txtActualVdd.Text = "5.000"
         End If
         ' ActualVdd is read back from the text box after it has been set, giving 4.096 with Vref

@@ -17,7 +17,7 @@ Partial Public Class Form1
                         End If
                     Case "M"
                         If rxBuf(3) = "D" Then
-                            model = Convert.ToString(rxBuf(6) & rxBuf(7) & rxBuf(8) & rxBuf(9) & rxBuf(10) & rxBuf(11) & rxBuf(12))
+                            model = rxBuf(6) & rxBuf(7) & rxBuf(8) & rxBuf(9) & rxBuf(10) & rxBuf(11) & rxBuf(12)
                             ' An unknown model string leaves lblModel unchanged.
                             Select Case model
                                 Case "iCP12v0"
@@ -32,7 +32,7 @@ Partial Public Class Form1
                         If rxBuf(3) = "D" Then
                             ' Only IDs "124" and "2A4" set the resolution; any other ID leaves
                             ' adc_resolution and the label as they were.
-                            device_id = Convert.ToString(rxBuf(10) & rxBuf(11) & rxBuf(12))
+                            device_id = rxBuf(10) & rxBuf(11) & rxBuf(12)
                             If device_id = "124" Then
                                 device_id_label = ""
                                 adc_resolution = 10
@@ -44,8 +44,8 @@ Partial Public Class Form1
                     Case "F"
                         If rxBuf(3) = "W" Then
                             'read revision number
-                            hw_version = Convert.ToString(rxBuf(6) & rxBuf(7) & "." & rxBuf(8) & rxBuf(9))
-                            sw_version = Convert.ToString(rxBuf(10) & rxBuf(11) & "." & rxBuf(12) & rxBuf(13))
+                            hw_version = rxBuf(6) & rxBuf(7) & "." & rxBuf(8) & rxBuf(9)
+                            sw_version = rxBuf(10) & rxBuf(11) & "." & rxBuf(12) & rxBuf(13)
                             ' The Double conversion drops leading zeros, e.g. "01.30" shows as
                             ' "1.3". The model and device-ID replies must arrive first, or their
                             ' label parts are missing.

@@ -7,7 +7,6 @@ Partial Public Class Form1
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         Dim stmp As String
         Dim buf_i, i As Integer
-        Dim value As Object
 
         ' Stopped for the whole tick so a slow tick cannot overlap the next; re-armed at the end
         ' only while connected.
@@ -27,11 +26,8 @@ Partial Public Class Form1
         End If
         ' Only one queued chunk is parsed per tick.
         If rcvQ.Count Then
-            stmp = String.Empty
             If debugMode Then lblRxBuffer.Text = rcvQ.Count.ToString
-            value = rcvQ.Dequeue()
-            stmp = DirectCast(value, String)
-            DataUpdate(stmp)
+            DataUpdate(rcvQ.Dequeue())
 
             ' A backlog above 5 chunks raises the process to High priority until the queue
             ' empties; pcPriority keeps each change from repeating every tick.
@@ -50,15 +46,15 @@ Partial Public Class Form1
                 stmp = SerialPort1.ReadExisting
                 txStrBuf_tmr = 0
                 If stmp = "#" Then
-                    txBuf_sent = CStr(0)
-                    rxBuf_ready = CStr(1)
+                    txBuf_sent = 0
+                    rxBuf_ready = 1
                 Else
                     DataUpdate(stmp)
                 End If
             End If
 
             If rxBuf_ready = 1 Then
-                rxBuf_ready = CStr(0)
+                rxBuf_ready = 0
                 txStrBuf_old = ""
                 txStrBuf_cnt = 0
                 ' Each acknowledgement adds 2 to signal strength, capped at 100: 97 becomes 99, 99
@@ -79,7 +75,7 @@ Partial Public Class Form1
                 If txStrBuf(0) <> "" Then
                     stmp = CheckSumXor(txStrBuf(0))
                     SerialPort1.Write(stmp)
-                    txBuf_sent = CStr(1)
+                    txBuf_sent = 1
                     txStrBuf_old = stmp
                     txStrBuf_tmr = 0
                     For buf_i = 0 To 8
@@ -106,15 +102,14 @@ Partial Public Class Form1
                     If txStrBuf_cnt < 9 Then
                         txStrBuf_cnt = txStrBuf_cnt + 1
                         SerialPort1.Write(txStrBuf_old)
-                        txBuf_sent = CStr(1)
+                        txBuf_sent = 1
                     Else
-                        stmp = "(---RESET---)"
-                        rtbData_Send(stmp)
+                        rtbData_Send("(---RESET---)")
                         lblMissData.Text = CStr(CDbl(lblMissData.Text) + 1)
                         txStrBuf_old = ""
                         txStrBuf_cnt = 0
                         txBuf_init = 0
-                        rxBuf_ready = CStr(0)
+                        rxBuf_ready = 0
                     End If
                 End If
             End If
@@ -129,18 +124,15 @@ Partial Public Class Form1
                     txStream_Timer = 0
                     ' No new TT0r request is queued while txBufStr already holds "(TT0r)".
                     If txBufStr <> "(TT0r)" Then
-                        stmp = "TT0r"
-                        TxCommandBuffer(stmp)
+                        TxCommandBuffer("TT0r")
                     End If
                 End If
             ElseIf txStream_Timer > 4 And tx_set = 0 Then
                 txStream_Timer = 0
                 If txtChannel.Text <> "" Then
-                    stmp = "ACMr"
-                    TxCommandBuffer(stmp)
+                    TxCommandBuffer("ACMr")
                 End If
-                stmp = "PCMr"
-                TxCommandBuffer(stmp)
+                TxCommandBuffer("PCMr")
             End If
             txStream_Timer = txStream_Timer + 1
 

@@ -390,7 +390,6 @@ errHandler:
 
     Public Sub SignalSetting()
 
-        Dim txControl As String
 
         Dim xPinType(5) As Char              ' Store the pin type (Analog/Digital)
 
@@ -453,12 +452,10 @@ errHandler:
         ' Pcmd2_Command(0) = "PPBw:" + Pin type + CHR(txCheckSum)
 
         ' PPAw:aaaaxaxx
-        txControl = "PPAw:" & xPinType(0) & xPinType(1) & xPinType(2) & xPinType(3) & "x" & xPinType(4) & "xx"
-        TxCommandBuffer(txControl)
+        TxCommandBuffer("PPAw:" & xPinType(0) & xPinType(1) & xPinType(2) & xPinType(3) & "x" & xPinType(4) & "xx")
 
         ' PPBw:xxaxxxxx
-        txControl = "PPBw:xx" & xPinType(5) & "xxxxx"
-        TxCommandBuffer(txControl)
+        TxCommandBuffer("PPBw:xx" & xPinType(5) & "xxxxx")
 
         ' Both pin commands go out in one transmission, and the buffer is emptied afterwards.
         TransmitCommand(txBufStr)
@@ -470,24 +467,20 @@ errHandler:
         If cboSecondsStr = "uSec" Then
             ' *** Setting the action of signal  ***
             ' * Channel number (2-digit value)
-            txControl = "ACMe:" & txtChannel.Text
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("ACMe:" & txtChannel.Text)
 
             ' * Enable scan mode (1-digit value)
-            txControl = "PCMe"
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("PCMe")
 
             ' * Period of time (3-digit value) & unit
             ' *     u = 1 us  (1~200)
             ' *    15 us  (15~999)
             ' *    15 ms  (15~999)
             xPeriod = Format(CInt(cboPeriod.Text), "000") & "u"
-            txControl = "TT0t:" & xPeriod
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("TT0t:" & xPeriod)
 
             ' * Reset period of time (1-digit value)
-            txControl = "TT0r"
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("TT0r")
 
             ' *** Stop the timer ***
             timer4.Enabled = False
@@ -496,24 +489,20 @@ errHandler:
 
             ' *** Setting the action of signal  ***
             ' * Channel number (2-digit value)
-            txControl = "ACMe:" & txtChannel.Text
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("ACMe:" & txtChannel.Text)
 
             ' * Enable scan mode (1-digit value)
-            txControl = "PCMe"
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("PCMe")
 
             ' * Period of time (3-digit value) & unit
             ' *     u = 1 us  (1~200)
             ' *    15 us  (15~999)
             ' *    15 ms  (15~999)
             xPeriod = Format(CInt(cboPeriod.Text), "000") & "m"
-            txControl = "TT0t:" & xPeriod
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("TT0t:" & xPeriod)
 
             ' * Reset period of time (1-digit value)
-            txControl = "TT0r"
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("TT0r")
 
             ' *** Stop the timer ***
             timer4.Enabled = False
@@ -522,12 +511,10 @@ errHandler:
 
             ' *** Setting the action of signal  ***
             ' * Channel number (2-digit value)
-            txControl = "ACMe:" & txtChannel.Text
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("ACMe:" & txtChannel.Text)
 
             ' * Reset period of time (1-digit value)
-            txControl = "ACMr"
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("ACMr")
 
             ' *** Setting value and enable a new timer for second case
             timer4.Interval = 1000 * CDbl(cboPeriod.Text)
@@ -537,12 +524,10 @@ errHandler:
 
             ' *** Setting the action of signal  ***
             ' * Channel number (2-digit value)
-            txControl = "ACMe:" & txtChannel.Text
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("ACMe:" & txtChannel.Text)
 
             ' * Reset period of time (1-digit value)
-            txControl = "ACMr"
-            TxCommandBuffer(txControl)
+            TxCommandBuffer("ACMr")
 
             ' *** Setting value and enable a new timer for minute case
             timer4.Interval = 60000 * CDbl(cboPeriod.Text)
@@ -655,8 +640,7 @@ errHandler:
 
             If cboSecondsStr = "mSec" Then
                 ' *** Disable ADC timer ***
-                Dim txControl As String = "TT0d"
-                TxCommandBuffer(txControl)
+                TxCommandBuffer("TT0d")
             End If
 
             ' Restores the threshold used outside fast mSec runs.

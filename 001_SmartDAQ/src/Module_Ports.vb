@@ -333,19 +333,15 @@ Module Module_Ports
             If cmdPinType(pinNum).Text = "Input" Then
                 cmdPinType(pinNum).Text = "Output"
                 cmdPinStatus(pinNum).Enabled = True
-                Dim cmd As String
                 ' The device command is "R", then the pin name, then "o" for output. For example,
                 ' A5 gives "RA5o".
-                cmd = "R" & pinName(pinNum) & "o"
-                TxCommandBuffer(cmd)
+                TxCommandBuffer("R" & pinName(pinNum) & "o")
                 cmdPinStatus(pinNum).Text = "Low"
                 cmdPinStatus(pinNum).BackColor = Color.Lime
             ElseIf cmdPinType(pinNum).Text = "Output" Then
                 cmdPinType(pinNum).Text = "Input"
                 cmdPinStatus(pinNum).Enabled = False
-                Dim cmd As String
-                cmd = "R" & pinName(pinNum) & "i"
-                TxCommandBuffer(cmd)
+                TxCommandBuffer("R" & pinName(pinNum) & "i")
 
             ElseIf cmdPinType(pinNum).Text = "Off" Then
                 cmdPinType(pinNum).Text = "On"
@@ -356,17 +352,13 @@ Module Module_Ports
             If cmdPinType(pinNum).Text = "Input" Then
                 cmdPinType(pinNum).Text = "Output"
                 cmdPinStatus(pinNum).Enabled = True
-                Dim cmd As String
-                cmd = "R" & pinName(pinNum) & "o"
-                TxCommandBuffer(cmd)
+                TxCommandBuffer("R" & pinName(pinNum) & "o")
                 cmdPinStatus(pinNum).Text = "Low"
                 cmdPinStatus(pinNum).BackColor = Color.Lime
             ElseIf cmdPinType(pinNum).Text = "Output" Then
                 cmdPinType(pinNum).Text = "Input"
                 cmdPinStatus(pinNum).Enabled = False
-                Dim cmd As String
-                cmd = "R" & pinName(pinNum) & "i"
-                TxCommandBuffer(cmd)
+                TxCommandBuffer("R" & pinName(pinNum) & "i")
             End If
         End If
         ' pinType mirrors the button text, so it may hold "Input", "Output", "On" or "Off".
@@ -405,16 +397,12 @@ Module Module_Ports
         If cmdPinStatus(pinNum).Text = "Low" Then
             cmdPinStatus(pinNum).Text = "High"
             cmdPinStatus(pinNum).BackColor = Color.Red
-            Dim cmd As String
-            cmd = "R" & pinName(pinNum) & "1"
-            TxCommandBuffer(cmd)
+            TxCommandBuffer("R" & pinName(pinNum) & "1")
 
         Else
             cmdPinStatus(pinNum).Text = "Low"
             cmdPinStatus(pinNum).BackColor = Color.Lime
-            Dim cmd As String
-            cmd = "R" & pinName(pinNum) & "0"
-            TxCommandBuffer(cmd)
+            TxCommandBuffer("R" & pinName(pinNum) & "0")
 
         End If
 
@@ -546,10 +534,8 @@ Module Module_Ports
 
             Form1.gbGraphMenu.Enabled = False
         Else
-            Dim cmd As String
             ' This sends the full channel set on every change, for example "ACMe:adi".
-            cmd = "ACMe:" & txtChannel.Text
-            TxCommandBuffer(cmd)
+            TxCommandBuffer("ACMe:" & txtChannel.Text)
             ' Index 0 always exists here, because a non-empty channel string means at least one
             ' trigger item was added.
             cboTriggerChannel.SelectedIndex = 0
