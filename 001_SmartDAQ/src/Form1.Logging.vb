@@ -61,7 +61,7 @@ Partial Public Class Form1
                 End If
 
                 EnableSaveFile = True
-                Dim t As Date = Now.Now
+                Dim t As Date = Now
                 DateNow = t.ToString("yyMMdd") & vbTab
 
                 Dim header As String

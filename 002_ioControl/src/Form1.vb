@@ -853,12 +853,12 @@ Public Class Form1
         Dim Value As String = ""
         ' Decides whether status buttons are clickable after a bulk type change. Only outputs are
         ' clickable.
-        Dim an As Boolean = True
+        Dim statusEnabled As Boolean = True
         ' One handler serves five buttons and tells them apart by control name.
-        Dim sb As String = CType(sender, System.Windows.Forms.Button).Name
+        Dim senderName As String = CType(sender, System.Windows.Forms.Button).Name
         ' Only set for Low and High, and only read in that branch.
         Dim pinColor As Color
-        If sb = cmdAll_Input.Name Or sb = cmdAll_Output.Name Then
+        If senderName = cmdAll_Input.Name Or senderName = cmdAll_Output.Name Then
             ' Each box that was checked fires its CheckedChanged handler here. That handler sends
             ' its own input command, flips neighboring boxes' Enabled, and sets the type text to
             ' "Input". The port writes below come after it, so the pins end as the buttons say.
@@ -869,37 +869,37 @@ Public Class Form1
             cbaA5.Checked = False
             cbaB2.Checked = False
         End If
-        If sb = cmdAll_Input.Name Then
+        If senderName = cmdAll_Input.Name Then
             ' Each mask has one character per bit, 0 to 7. "x" marks a bit the form does not
             ' offer, matching the indices read in dataUpdate.
             SerialPort1.Write("(PPAw:iiiixixx)")
             SerialPort1.Write("(PPBw:iiixxxxx)")
             SerialPort1.Write("(PPCw:iiixxxii)")
             Value = "Input"
-            an = False
+            statusEnabled = False
             cmdAll_Low.Enabled = False
             cmdAll_High.Enabled = False
-        ElseIf sb = cmdAll_Output.Name Then
+        ElseIf senderName = cmdAll_Output.Name Then
             SerialPort1.Write("(PPAw:ooooxoxx)")
             SerialPort1.Write("(PPBw:oooxxxxx)")
             SerialPort1.Write("(PPCw:oooxxxoo)")
             Value = "Output"
-            an = True
+            statusEnabled = True
             cmdAll_Low.Enabled = True
             cmdAll_High.Enabled = True
-        ElseIf sb = cmdAll_Low.Name Then
+        ElseIf senderName = cmdAll_Low.Name Then
             SerialPort1.Write("(PPAw:0000x0xx)")
             SerialPort1.Write("(PPBw:000xxxxx)")
             SerialPort1.Write("(PPCw:000xxx00)")
             Value = "Low"
             pinColor = Color.Lime
-        ElseIf sb = cmdAll_High.Name Then
+        ElseIf senderName = cmdAll_High.Name Then
             SerialPort1.Write("(PPAw:1111x1xx)")
             SerialPort1.Write("(PPBw:111xxxxx)")
             SerialPort1.Write("(PPCw:111xxx11)")
             Value = "High"
             pinColor = Color.Red
-        ElseIf sb = cmdAll_Analog.Name Then
+        ElseIf senderName = cmdAll_Analog.Name Then
             ' Only pins that have an analog box get "a". Port C is left alone.
             SerialPort1.Write("(PPAw:aaaaxaxx)")
             SerialPort1.Write("(PPBw:xxaxxxxx)")
@@ -928,33 +928,33 @@ Public Class Form1
             ' These must come after the unchecks at the top, or the handlers would overwrite the
             ' type text with "Input".
             cmdTypeA0.Text = Value
-            cmdStatusA0.Enabled = an
+            cmdStatusA0.Enabled = statusEnabled
             cmdTypeA1.Text = Value
-            cmdStatusA1.Enabled = an
+            cmdStatusA1.Enabled = statusEnabled
             cmdTypeA2.Text = Value
-            cmdStatusA2.Enabled = an
+            cmdStatusA2.Enabled = statusEnabled
             cmdTypeA3.Text = Value
-            cmdStatusA3.Enabled = an
+            cmdStatusA3.Enabled = statusEnabled
             cmdTypeA5.Text = Value
-            cmdStatusA5.Enabled = an
+            cmdStatusA5.Enabled = statusEnabled
 
             cmdTypeB0.Text = Value
-            cmdStatusB0.Enabled = an
+            cmdStatusB0.Enabled = statusEnabled
             cmdTypeB1.Text = Value
-            cmdStatusB1.Enabled = an
+            cmdStatusB1.Enabled = statusEnabled
             cmdTypeB2.Text = Value
-            cmdStatusB2.Enabled = an
+            cmdStatusB2.Enabled = statusEnabled
 
             cmdTypeC0.Text = Value
-            cmdStatusC0.Enabled = an
+            cmdStatusC0.Enabled = statusEnabled
             cmdTypeC1.Text = Value
-            cmdStatusC1.Enabled = an
+            cmdStatusC1.Enabled = statusEnabled
             cmdTypeC2.Text = Value
-            cmdStatusC2.Enabled = an
+            cmdStatusC2.Enabled = statusEnabled
             cmdTypeC6.Text = Value
-            cmdStatusC6.Enabled = an
+            cmdStatusC6.Enabled = statusEnabled
             cmdTypeC7.Text = Value
-            cmdStatusC7.Enabled = an
+            cmdStatusC7.Enabled = statusEnabled
         ElseIf Value = "Low" Or Value = "High" Then
 
             cmdStatusA0.Text = Value
